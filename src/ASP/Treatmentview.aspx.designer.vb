@@ -7,6 +7,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class pp_treatmentview_aspx
         Inherits Global.PP_Treatmentview
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -110,7 +111,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery-1.9.0.js""></script>" & vbCrLf & "    <script src=""js/jquery-ui-1.10.0.custom.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
             Dim jqueryUiCss As HtmlLink = __BuildControl__control9()
             parser.AddParsedSubObject(jqueryUiCss)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 3817, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1395, True))
             Return head
         End Function
 
