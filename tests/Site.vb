@@ -43,6 +43,7 @@ INSERT INTO Consultation VALUES (1, 'OP-1', 'PT00000001', 'D1', '2026-11-02 10:0
         Dim start As New ProcessStartInfo("bash", Path.Combine(root, "start.sh"))
         start.Environment("SITE") = Folder
         start.Environment("PORT") = port.ToString()
+        start.Environment("TMPDIR") = Folder
         _host = Process.Start(start)
         Using client As New HttpClient()
             For attempt As Integer = 1 To 120
