@@ -11,6 +11,14 @@ Partial Public Class PP_Treatmentview
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         _genFun.CheckPotalSession()
 
+        _Criteria.Clear()
+        Dim Hospital As HospitalBLL = New HospitalBLL()
+        Dim hospDto As HospitalDto = Hospital.Retrieve(_Criteria)(0)
+        If (hospDto.CentralHospital = True) Then
+            ' Set before the first-load fill calls, so FillDoctor sees "Y" on the first load too.
+            ViewState("_CentralHospital") = "Y"
+        End If
+
         If IsPostBack = False Then
             FillHospital()
             FillPatient()
@@ -20,15 +28,6 @@ Partial Public Class PP_Treatmentview
             ' On postback the lists are not refilled here; only the client script is registered
             ' again.
             _genFun.RunScript(Me, "SetDataTable();", False)
-        End If
-
-        _Criteria.Clear()
-        Dim Hospital As HospitalBLL = New HospitalBLL()
-        Dim hospDto As HospitalDto = Hospital.Retrieve(_Criteria)(0)
-        If (hospDto.CentralHospital = True) Then
-            ' This runs after the first-load fill calls, so FillDoctor sees "Y" only on later
-            ' postbacks.
-            ViewState("_CentralHospital") = "Y"
         End If
 
         Dim IsPortalPapointmentCreated As Boolean = False
@@ -89,16 +88,16 @@ Partial Public Class PP_Treatmentview
             Dim dtData As New DataTable
             dtData = Bll.GetLinkedPatients(CLng(Session("PortalUserCode")))
 
-            If dtData.Rows.Count > 0 Then
-                Dim dr As DataRow() = dtData.Select("PPN_ACTIVE=1")
+            Dim dr As DataRow() = dtData.Select("PPN_ACTIVE=1")
+            If dr.Length > 0 Then
                 Dim copyTable As DataTable = dr.CopyToDataTable
                 cmbPatient.DataSource = copyTable
                 cmbPatient.DataTextField = "PatientName"
                 cmbPatient.DataValueField = "PT_NO"
                 cmbPatient.DataBind()
 
-                ' "All" goes at index 0, which FillRepeater maps to "A". With no linked rows the
-                ' list stays empty.
+                ' "All" goes at index 0, which FillRepeater maps to "A". With no active linked
+                ' rows the list stays empty.
                 cmbPatient.Items.Insert(0, New ListItem("All", "All"))
                 cmbPatient.SelectedIndex = 0
             End If
@@ -126,6 +125,8 @@ Partial Public Class PP_Treatmentview
                     Dim dr As DataRow() = dtdocs.Select("[DoCode] IN (" & DoCode & ")", sortExpression)
                     If dr.Count > 0 Then
                         cmbDoctor.DataSource = dr.CopyToDataTable
+                    Else
+                        cmbDoctor.DataSource = New DataTable
                     End If
                 Else
                     cmbDoctor.DataSource = dtdocs
@@ -140,6 +141,8 @@ Partial Public Class PP_Treatmentview
                     Dim dr As DataRow() = dtdocs.Select("[DoCode] IN (" & DoCode & ")", sortExpression)
                     If dr.Count > 0 Then
                         cmbDoctor.DataSource = dr.CopyToDataTable
+                    Else
+                        cmbDoctor.DataSource = New DataTable
                     End If
                 Else
                     cmbDoctor.DataSource = dtdocs
@@ -203,10 +206,10 @@ Partial Public Class PP_Treatmentview
 
                 StrDoCodes = StrDoCodes.TrimEnd(","c)
                 ' FillDoctor rebinds the list and selects "All", so the previous doctor choice is
-                ' saved and put back.
+                ' saved and put back when it is still in the list.
                 Dim selValue As String = cmbDoctor.SelectedValue
                 FillDoctor(StrDoCodes)
-                cmbDoctor.SelectedValue = selValue
+                If cmbDoctor.Items.FindByValue(selValue) IsNot Nothing Then cmbDoctor.SelectedValue = selValue
 
             End If
 

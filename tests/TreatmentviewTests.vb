@@ -57,6 +57,8 @@ Public Class TreatmentviewTests
     Public Sub Job4_AHospitalOfACentralInstallationShowsItsDoctorsAndCards()
         _site.Sql("UPDATE Hospital SET CentralHospital = 1;")
         Try
+            ' The first load already lists the doctors who work in the installation's hospital.
+            Assert.Equal({"0", "D1", "D2", "D3"}, SignedIn("2").Options("cmbDoctor"))
             Dim browser As Browser = SignedIn("1")
             browser.Choose("cmbHospital", "H2")
             Assert.Equal({"3"}, browser.Hidden("hidvisitslno"))
