@@ -60,9 +60,8 @@ Partial Public Class PP_Treatmentview
         Dim HospitalBAL As HospitalBLL = New HospitalBLL()
         Dim hospBll As MultiHospitalBLL = New MultiHospitalBLL()
         Dim _Criteria As Criteria = New Criteria()
-        Dim objHospDto As HospitalDto = New HospitalDto()
 
-        objHospDto = HospitalBAL.Retrieve(_Criteria)(0)
+        Dim objHospDto As HospitalDto = HospitalBAL.Retrieve(_Criteria)(0)
         ' The filter is added after the first Retrieve, so that call stays unfiltered.
         _Criteria.Add("Active", "=", "Y", "")
         cmbHospital.DataSource = hospBll.RetrieveAsDt(_Criteria)
@@ -85,13 +84,11 @@ Partial Public Class PP_Treatmentview
     Private Sub FillPatient()
         Try
             Dim Bll As PortalUserBLL = New PortalUserBLL
-            Dim dtData As New DataTable
-            dtData = Bll.GetLinkedPatients(CLng(Session("PortalUserCode")))
+            Dim dtData As DataTable = Bll.GetLinkedPatients(CLng(Session("PortalUserCode")))
 
             Dim dr As DataRow() = dtData.Select("PPN_ACTIVE=1")
             If dr.Length > 0 Then
-                Dim copyTable As DataTable = dr.CopyToDataTable
-                cmbPatient.DataSource = copyTable
+                cmbPatient.DataSource = dr.CopyToDataTable
                 cmbPatient.DataTextField = "PatientName"
                 cmbPatient.DataValueField = "PT_NO"
                 cmbPatient.DataBind()
@@ -156,7 +153,7 @@ Partial Public Class PP_Treatmentview
             cmbDoctor.DataValueField = "DoCode"
             cmbDoctor.DataBind()
             ' The "All" entry has value "0", which FillRepeater treats as no doctor filter.
-            cmbDoctor.Items.Insert(0, New ListItem("All", CStr(0)))
+            cmbDoctor.Items.Insert(0, New ListItem("All", "0"))
             cmbDoctor.SelectedIndex = 0
 
         Catch ex As Exception
@@ -190,11 +187,10 @@ Partial Public Class PP_Treatmentview
             Dim Bll As PortalUserBLL = New PortalUserBLL
             Dim dtData As DataTable = Bll.GetTreatmentData(PtNo, MHCode, CStr(Session("PortalUserCode")), cmbHospital.SelectedValue)
 
-            Dim dt As New DataTable
             Dim view As New DataView(dtData)
 
             ' Distinct doctor and hospital pairs, so each doctor appears once per hospital.
-            dt = view.ToTable(True, "DOCODE", "OPC_MHCODE")
+            Dim dt As DataTable = view.ToTable(True, "DOCODE", "OPC_MHCODE")
 
             If dt.Rows.Count > 0 Then
 
