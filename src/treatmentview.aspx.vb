@@ -115,7 +115,7 @@ Partial Public Class PP_Treatmentview
 
                 Dim dtdocs As DataTable = Docbll.GetMultiHospitalDoctors(_Criteria, cmbHospital.SelectedValue)
 
-                Dim sortExpression As String = " DocName" & " " & "ASC"
+                Dim sortExpression As String = "DocName ASC"
                 If DoCode.Trim.Length > 0 Then
                     ' DoCode is the quoted, comma-separated list built in FillRepeater, e.g.
                     ' "'D1','D2'" gives IN ('D1','D2').
@@ -133,7 +133,7 @@ Partial Public Class PP_Treatmentview
 
                 _Criteria.Add("Active", "=", "Y", "")
                 Dim dtdocs As DataTable = Docbll.RetrieveAsDt(_Criteria, "")
-                Dim sortExpression As String = " DocName" & " " & "ASC"
+                Dim sortExpression As String = "DocName ASC"
                 If DoCode.Trim.Length > 0 Then
                     Dim dr As DataRow() = dtdocs.Select("[DoCode] IN (" & DoCode & ")", sortExpression)
                     If dr.Count > 0 Then
